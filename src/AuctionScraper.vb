@@ -31,6 +31,7 @@ Module AuctionScraper
         r = m.GetResponse()
         Dim abc As New StreamReader(r.GetResponseStream)
         PageHtml = abc.ReadToEnd()
+        r.Close()
 
     End Function
     Public Function StripTags(ByVal txt As String) As String ' function to strip HTML

@@ -62,6 +62,7 @@ Partial Public Class frmnag
         '
         'NagOkButton
         '
+        Me.NagOkButton.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.NagOkButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.NagOkButton.Location = New System.Drawing.Point(208, 144)
         Me.NagOkButton.Name = "cmdok"

@@ -42,6 +42,7 @@ Partial Public Class frmoptions
         '
         'OkButton
         '
+        Me.OkButton.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.OkButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.OkButton.Location = New System.Drawing.Point(232, 16)
         Me.OkButton.Name = "cmdok"

@@ -50,6 +50,7 @@ Partial Class frmreg
         '
         'OkButton
         '
+        Me.OkButton.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.OkButton.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.OkButton.Location = New System.Drawing.Point(224, 16)
         Me.OkButton.Name = "cmdok"

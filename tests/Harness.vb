@@ -1,0 +1,137 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' Runs a test's steps as the program runs its own: on a UI thread of their own, with each modal
+' window (the nag, a dialog, a message box) answered from a Windows Forms timer. The database,
+' the registry settings and the stand-in's files are put back as the test found them.
+' Under the test host, Application.StartupPath is the host's folder, so each main form is
+' pointed at the aucspy.mdb beside aucspy.exe in the test's output.
+Public MustInherit Class AucspyTest
+    Implements IDisposable
+
+    Protected ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
+    Protected ReadOnly Database As String = Path.Combine(Folder, "aucspy.mdb")
+    Protected ReadOnly WebFolder As String = Path.GetFullPath(Path.Combine(Folder, "../../../../stubs/web"))
+    Private ReadOnly saved As New Dictionary(Of String, Byte())
+    Private ReadOnly settings As New Dictionary(Of String, Object)
+
+    Protected Sub New()
+        For Each file As String In New String() {Database, Path.Combine(WebFolder, "items.txt"), Path.Combine(WebFolder, "aucspyver.txt")}
+            saved(file) = IO.File.ReadAllBytes(file)
+        Next
+        Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("Software\aucspy")
+        If key IsNot Nothing Then
+            For Each name As String In key.GetValueNames()
+                settings(name) = key.GetValue(name)
+            Next
+            key.Close()
+        End If
+        AuctionScraper.SiteUrl = "http://cgi.ebay.co.uk"
+        AuctionScraper.ShowUpdate = True
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each file As KeyValuePair(Of String, Byte()) In saved
+            IO.File.WriteAllBytes(file.Key, file.Value)
+        Next
+        Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("Software\aucspy", False)
+        If settings.Count > 0 Then
+            Dim key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Software\aucspy")
+            For Each setting As KeyValuePair(Of String, Object) In settings
+                key.SetValue(setting.Key, setting.Value)
+            Next
+            key.Close()
+        End If
+    End Sub
+
+    'what each modal window said (a message box's text, else the form's name), in order
+    Protected Function Run(ByVal steps As Action, Optional ByVal answer As Func(Of Form, Boolean) = Nothing) As List(Of String)
+        Dim shown As New List(Of String), handled As New HashSet(Of Form), failure As Exception = Nothing
+        Dim ui As New Threading.Thread(
+            Sub()
+                Dim answers As New Timer With {.Interval = 100}
+                AddHandler answers.Tick,
+                    Sub()
+                        Try
+                            For Each window As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
+                                If Not window.Modal OrElse Not window.Visible OrElse handled.Contains(window) Then Continue For
+                                Dim message As Reflection.FieldInfo = window.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                If message IsNot Nothing Then
+                                    shown.Add(CStr(message.GetValue(window)))
+                                    window.Close()
+                                ElseIf TypeOf window Is frmnag Then
+                                    If Not CType(window, frmnag).NagOkButton.Enabled Then Continue For
+                                    shown.Add(window.Name)
+                                    CType(window, frmnag).NagOkButton.PerformClick()
+                                Else
+                                    If answer Is Nothing OrElse Not answer(window) Then Continue For
+                                    shown.Add(window.Name)
+                                End If
+                                handled.Add(window)
+                            Next
+                        Catch ex As Exception
+                            failure = ex
+                        End Try
+                    End Sub
+                answers.Start()
+                Try
+                    steps()
+                Catch ex As Exception
+                    failure = ex
+                End Try
+                answers.Dispose()
+            End Sub)
+        ui.SetApartmentState(Threading.ApartmentState.STA)
+        ui.Start()
+        Assert.True(ui.Join(TimeSpan.FromMinutes(2)), "the steps did not end")
+        If failure IsNot Nothing Then Throw New Exception("failed on the UI thread", failure)
+        Return shown
+    End Function
+
+    Protected Function Create() As frmaucspy
+        Dim form As New frmaucspy()
+        form.RefreshTimer.Stop()
+        form.DatabaseConnection.ConnectionString = form.DatabaseConnection.ConnectionString.Replace(Application.StartupPath, Folder)
+        Return form
+    End Function
+
+    'a main form loaded as the program loads it, the nag answered
+    Protected Function Open() As frmaucspy
+        Dim form As frmaucspy = Create()
+        form.Show()
+        Return form
+    End Function
+
+    Protected Sub Close(ByVal form As frmaucspy)
+        form.RefreshTimer.Stop()
+        form.Dispose()
+    End Sub
+
+    'puts these rows, and only these, in aucspy.mdb through the program's own adapter
+    Protected Sub Store(ByVal ParamArray rows()() As String)
+        Dim form As frmaucspy = Create()
+        form.DataAdapter.Fill(form.AuctionData)
+        For Each row As DataRow In form.AuctionData.auction.Select()
+            row.Delete()
+        Next
+        For Each row() As String In rows
+            form.AuctionData.auction.AddauctionRow(row(0), row(1), row(2), row(3), row(4))
+        Next
+        form.DataAdapter.Update(form.AuctionData)
+        form.Dispose()
+    End Sub
+
+    'the rows in aucspy.mdb as a restarted program loads them, each as "Item|Description|Price|Bidder|Ends"
+    Protected Function Stored() As List(Of String)
+        Dim form As frmaucspy = Create(), rows As New List(Of String)
+        form.DataAdapter.Fill(form.AuctionData)
+        For Each row As DataRow In form.AuctionData.auction.Rows
+            rows.Add(String.Join("|", row.ItemArray))
+        Next
+        form.Dispose()
+        Return rows
+    End Function
+
+    Protected Sub WriteItems(ByVal ParamArray lines() As String)
+        IO.File.WriteAllLines(Path.Combine(WebFolder, "items.txt"), lines)
+    End Sub
+End Class

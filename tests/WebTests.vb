@@ -1,0 +1,111 @@
+' Add, update and check version through the stand-in for the eBay and update sites (stubs/web).
+Public Class WebTests
+    Inherits AucspyTest
+
+    Private Const Teapot As String = "1001|Blue teapot|£12.50|jsmith(42)|14-Dec-26 20:00:00 GMT"
+
+    Public Sub New()
+        WriteItems("1001|Blue teapot|£12.50|jsmith (42)|14-Dec-26 20:00:00 GMT|no",
+                   "1002|Red kettle|£3.00||15-Dec-26 20:00:00 GMT|no",
+                   "1003|Brass lamp|£20.00|lamplighter (7)|01-Dec-26 18:00:00 GMT|yes")
+    End Sub
+
+    'answers each add dialog with the next of these numbers
+    Private Function Typing(ByVal ParamArray numbers() As String) As Func(Of Form, Boolean)
+        Dim queue As New Queue(Of String)(numbers)
+        Return Function(window As Form)
+                   Dim dialog As frmadditm = TryCast(window, frmadditm)
+                   If dialog Is Nothing Then Return False
+                   dialog.ItemNumberBox.Text = queue.Dequeue()
+                   dialog.OkButton.PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    <Fact>
+    Public Sub AddSavesTheItemFromItsPage()
+        Store()
+        Dim shown As List(Of String) = Run(
+            Sub()
+                Dim form As frmaucspy = Open()
+                form.AddButton.PerformClick()
+                form.AddMenuItem.PerformClick()
+                Close(form)
+            End Sub, Typing("1001", "1002"))
+        Assert.Equal({"frmnag", "frmnag", "frmadditm", "frmnag", "frmadditm"}, shown)
+        Assert.Equal({Teapot, "1002|Red kettle|£3.00|N/A|15-Dec-26 20:00:00 GMT"}, Stored())
+    End Sub
+
+    <Fact>
+    Public Sub AddRefusesAKnownUnknownOrEmptyNumber()
+        Store(Teapot.Split("|"c))
+        Dim shown As List(Of String) = Run(
+            Sub()
+                Dim form As frmaucspy = Open()
+                form.AddButton.PerformClick()
+                form.AddButton.PerformClick()
+                form.AddButton.PerformClick()
+                Close(form)
+            End Sub, Typing("1001", "9999", ""))
+        Assert.Equal({"frmnag", "frmnag", "frmadditm", "Already watching this item", "frmnag", "frmadditm", "Sorry there was a problem with item 9999", "frmnag", "frmadditm"}, shown)
+        Assert.Equal({Teapot}, Stored())
+    End Sub
+
+    <Fact>
+    Public Sub UnregisteredAddStopsAtTwoRows()
+        Store(Teapot.Split("|"c), {"1002", "Red kettle", "£3.00", "N/A", "15-Dec-26 20:00:00 GMT"})
+        Dim shown As List(Of String) = Run(
+            Sub()
+                Dim form As frmaucspy = Open()
+                form.AddButton.PerformClick()
+                Close(form)
+            End Sub, Typing("1003"))
+        Assert.Equal({"frmnag", "frmnag"}, shown)
+        Assert.Equal(2, Stored().Count)
+    End Sub
+
+    <Fact>
+    Public Sub AnEndedAuctionShowsEnded()
+        Store()
+        Run(Sub()
+                Dim form As frmaucspy = Open()
+                form.AddButton.PerformClick()
+                Close(form)
+            End Sub, Typing("1003"))
+        Assert.Equal({"1003|Brass lamp|£20.00|lamplighter(7)|Ended"}, Stored())
+    End Sub
+
+    <Fact>
+    Public Sub UpdateTellsOfANewBid()
+        Store(Teapot.Split("|"c))
+        Dim shown As List(Of String) = Run(
+            Sub()
+                Dim form As frmaucspy = Open()
+                form.UpdateButton.PerformClick()
+                WriteItems("1001|Blue teapot|£14.00|bidder2 (3)|14-Dec-26 20:00:00 GMT|no")
+                form.UpdateMenuItem.PerformClick()
+                Close(form)
+            End Sub)
+        Assert.Equal({"frmnag", "New bid(s) detected"}, shown)
+        Assert.Equal({"1001|Blue teapot|£14.00|bidder2(3)|14-Dec-26 20:00:00 GMT"}, Stored())
+    End Sub
+
+    <Fact>
+    Public Sub CheckVersionComparesWithTheRunningVersion()
+        Dim version As String = Path.Combine(WebFolder, "aucspyver.txt")
+        Dim shown As List(Of String) = Run(
+            Sub()
+                Dim form As frmaucspy = Open()
+                File.WriteAllText(version, "99.0")
+                form.CheckVersionMenuItem.PerformClick()
+                File.WriteAllText(version, FileVersionInfo.GetVersionInfo(GetType(frmaucspy).Assembly.Location).ProductVersion)
+                form.CheckVersionMenuItem.PerformClick()
+                Dim proxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
+                Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:1")
+                form.CheckVersionMenuItem.PerformClick()
+                Net.WebRequest.DefaultWebProxy = proxy
+                Close(form)
+            End Sub)
+        Assert.Equal({"frmnag", "Version 99.0 of Aucspy is out", "This is the current version of Aucspy", "Sorry there was a problem checking for a new version"}, shown)
+    End Sub
+End Class
