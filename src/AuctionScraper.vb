@@ -156,6 +156,8 @@ Module AuctionScraper
         rgae.SetValue("regcode", RegCode)
         If SiteUrl = "http://cgi.ebay.co.uk" Then
             rgae.SetValue("site", "uk")
+        ElseIf SiteUrl = "http://cgi.ebay.com.au" Then
+            rgae.SetValue("site", "au")
         Else
             rgae.SetValue("site", "com")
         End If
@@ -173,6 +175,8 @@ Module AuctionScraper
             RegCode = rgae.GetValue("regcode")
             If rgae.GetValue("site") = "com" Then
                 SiteUrl = "http://cgi.ebay.com"
+            ElseIf rgae.GetValue("site") = "au" Then
+                SiteUrl = "http://cgi.ebay.com.au"
             End If
             ShowUpdate = rgae.GetValue("showupdate")
             rgae.Close()

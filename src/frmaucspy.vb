@@ -149,8 +149,8 @@ Public Class frmaucspy
         goto_bid = True
         Dim rowvinst As Integer
         rowvinst = AuctionGrid.CurrentRowIndex
-        ' CurrentRowIndex is -1 when the grid has no current row.
-        If rowvinst < 0 Then
+        ' CurrentRowIndex is -1 when the grid has no current row; Mono's grid keeps 0 on an empty list.
+        If rowvinst < 0 Or rowvinst >= AuctionData.auction.Rows.Count Then
             Exit Sub
         End If
         ' Column 0 holds the item number.
@@ -330,7 +330,7 @@ Public Class frmaucspy
     Private Sub onclickremove(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoveButton.Click
         Dim currentrow As Integer
         currentrow = AuctionGrid.CurrentRowIndex
-        If currentrow < 0 Then
+        If currentrow < 0 Or currentrow >= AuctionData.auction.Rows.Count Then
             Exit Sub
         End If
         ' Removes the row through the binding context so the index matches the grid's current row.

@@ -6,9 +6,7 @@ Namespace Global.System.Diagnostics
 
     Public Class Process
         Public Shared Sub Start(ByVal fileName As String)
-            Dim opener As New ProcessStartInfo("xdg-open", """" & fileName.Replace("\", "/") & """")
-            opener.UseShellExecute = False
-            GetType(ProcessStartInfo).Assembly.GetType("System.Diagnostics.Process").GetMethod("Start", New Type() {GetType(ProcessStartInfo)}).Invoke(Nothing, New Object() {opener})
+            Shell("xdg-open """ & fileName.Replace("\", "/") & """", AppWinStyle.NormalFocus)
         End Sub
     End Class
 

@@ -29,7 +29,11 @@ Public MustInherit Class AucspyTest
         AuctionScraper.ShowUpdate = True
     End Sub
 
+    Protected Overridable Sub Finish()
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
+        Finish()
         For Each file As KeyValuePair(Of String, Byte()) In saved
             IO.File.WriteAllBytes(file.Key, file.Value)
         Next
@@ -43,8 +47,9 @@ Public MustInherit Class AucspyTest
         End If
     End Sub
 
-    'what each modal window said (a message box's text, else the form's name), in order
-    Protected Function Run(ByVal steps As Action, Optional ByVal answer As Func(Of Form, Boolean) = Nothing) As List(Of String)
+    'what each modal window said (a message box's text, else the form's name), in order;
+    'answer is handed each modal window that is neither the nag nor a message box
+    Protected Function Run(ByVal steps As Action, Optional ByVal answer As Action(Of Form) = Nothing) As List(Of String)
         Dim shown As New List(Of String), handled As New HashSet(Of Form), failure As Exception = Nothing
         Dim ui As New Threading.Thread(
             Sub()
@@ -54,19 +59,26 @@ Public MustInherit Class AucspyTest
                         Try
                             For Each window As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
                                 If Not window.Modal OrElse Not window.Visible OrElse handled.Contains(window) Then Continue For
-                                Dim message As Reflection.FieldInfo = window.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                If message IsNot Nothing Then
-                                    shown.Add(CStr(message.GetValue(window)))
-                                    window.Close()
-                                ElseIf TypeOf window Is frmnag Then
-                                    If Not CType(window, frmnag).NagOkButton.Enabled Then Continue For
-                                    shown.Add(window.Name)
-                                    CType(window, frmnag).NagOkButton.PerformClick()
-                                Else
-                                    If answer Is Nothing OrElse Not answer(window) Then Continue For
-                                    shown.Add(window.Name)
-                                End If
+                                Dim nag As frmnag = TryCast(window, frmnag)
+                                If nag IsNot Nothing AndAlso Not nag.NagOkButton.Enabled Then Continue For
                                 handled.Add(window)
+                                Dim message As Reflection.FieldInfo = window.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                shown.Add(If(message Is Nothing, window.Name, CStr(message?.GetValue(window))))
+                                'answered from the message queue, so that a window the answer opens is answered too
+                                window.BeginInvoke(
+                                    Sub()
+                                        Try
+                                            If message IsNot Nothing Then
+                                                window.Close()
+                                            ElseIf nag IsNot Nothing Then
+                                                nag.NagOkButton.PerformClick()
+                                            Else
+                                                answer(window)
+                                            End If
+                                        Catch ex As Exception
+                                            failure = ex
+                                        End Try
+                                    End Sub)
                             Next
                         Catch ex As Exception
                             failure = ex

@@ -11,15 +11,13 @@ Public Class WebTests
     End Sub
 
     'answers each add dialog with the next of these numbers
-    Private Function Typing(ByVal ParamArray numbers() As String) As Func(Of Form, Boolean)
+    Private Function Typing(ByVal ParamArray numbers() As String) As Action(Of Form)
         Dim queue As New Queue(Of String)(numbers)
-        Return Function(window As Form)
-                   Dim dialog As frmadditm = TryCast(window, frmadditm)
-                   If dialog Is Nothing Then Return False
+        Return Sub(window As Form)
+                   Dim dialog As frmadditm = DirectCast(window, frmadditm)
                    dialog.ItemNumberBox.Text = queue.Dequeue()
                    dialog.OkButton.PerformClick()
-                   Return True
-               End Function
+               End Sub
     End Function
 
     <Fact>

@@ -1,0 +1,106 @@
+' The jobs that run through the first commit's forms with no stand-in beyond the database.
+Public Class FormTests
+    Inherits AucspyTest
+
+    <Fact>
+    Public Sub RemoveTakesTheCurrentRowOutOfTheGridAndTheDatabase()
+        Store({"1001", "Blue teapot", "£12.50", "jsmith(42)", "14-Dec-26 20:00:00 GMT"}, {"1002", "Red kettle", "£3.00", "N/A", "15-Dec-26 20:00:00 GMT"})
+        Dim left As New List(Of Integer)
+        Run(Sub()
+                Dim form As frmaucspy = Open()
+                For Each click As Integer In {1, 2, 3}
+                    form.RemoveButton.PerformClick()
+                    left.Add(form.AuctionData.auction.Rows.Count)
+                Next
+                Close(form)
+            End Sub)
+        Assert.Equal({1, 0, 0}, left)
+        Assert.Empty(Stored())
+    End Sub
+
+    <Fact>
+    Public Sub OptionsAreSavedAndReadBackOnTheNextStart()
+        Dim intervalEnabled As Boolean = True
+        Dim shown As List(Of String) = Run(
+            Sub()
+                Dim form As frmaucspy = Open()
+                form.OptionsButton.PerformClick()
+                Close(form)
+                AuctionScraper.SiteUrl = "http://cgi.ebay.co.uk"
+                AuctionScraper.ShowUpdate = True
+                Close(Open())
+            End Sub,
+            Sub(window As Form)
+                Dim options As frmoptions = DirectCast(window, frmoptions)
+                intervalEnabled = options.IntervalComboBox.Enabled
+                options.AuRadio.Checked = True
+                options.ShowUpdateCheckBox.Checked = False
+                options.OkButton.PerformClick()
+            End Sub)
+        Assert.Equal({"frmnag", "frmoptions", "frmnag"}, shown)
+        Assert.False(intervalEnabled)
+        Assert.Equal("http://cgi.ebay.com.au", AuctionScraper.SiteUrl)
+        Assert.False(AuctionScraper.ShowUpdate)
+    End Sub
+
+    <Fact>
+    Public Sub AWrongRegistrationLeavesTheCopyUnregistered()
+        Dim codes As New Queue(Of String())({New String() {"someone", "not-a-code"}, New String() {"", "not-a-code"}})
+        Dim registerShown As Boolean
+        Dim shown As List(Of String) = Run(
+            Sub()
+                Dim form As frmaucspy = Open()
+                form.RegisterMenuItem.PerformClick()
+                form.RegisterMenuItem.PerformClick()
+                registerShown = form.RegisterMenuItem.Visible
+                Close(form)
+            End Sub,
+            Sub(window As Form)
+                Dim register As frmreg = DirectCast(window, frmreg)
+                Dim entry() As String = codes.Dequeue()
+                register.UserBox.Text = entry(0)
+                register.RegCodeBox.Text = entry(1)
+                register.OkButton.PerformClick()
+            End Sub)
+        Assert.Equal({"frmnag", "frmreg", "Not a valid registration", "frmreg"}, shown)
+        Assert.True(registerShown)
+        Assert.False(AuctionScraper.IsEnabled)
+    End Sub
+
+    <Fact>
+    Public Sub TheNagsOkWaitsForItsTimer()
+        Dim started As Date = Now
+        Run(Sub() Close(Open()))
+        Assert.InRange((Now - started).TotalSeconds, 5.5, 30)
+    End Sub
+
+    <Fact>
+    Public Sub ClosingHidesToTheTrayAndItsDoubleClickShowsTheWindow()
+        Dim visible As New List(Of Boolean)
+        Run(Sub()
+                Dim form As frmaucspy = Open()
+                form.Close()
+                visible.Add(form.Visible)
+                GetType(NotifyIcon).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.TrayIcon, {EventArgs.Empty})
+                visible.Add(form.Visible)
+                Close(form)
+            End Sub)
+        Assert.Equal({False, True}, visible)
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheRunningVersion()
+        Dim version As String = Nothing
+        Run(Sub()
+                Dim form As frmaucspy = Open()
+                form.AboutBoxMenuItem.PerformClick()
+                Close(form)
+            End Sub,
+            Sub(window As Form)
+                Dim about As frmabout = DirectCast(window, frmabout)
+                version = about.VersionLabel.Text
+                about.OkButton.PerformClick()
+            End Sub)
+        Assert.Equal("Version " & FileVersionInfo.GetVersionInfo(GetType(frmaucspy).Assembly.Location).ProductVersion, version)
+    End Sub
+End Class
