@@ -82,10 +82,19 @@ Public Class WebTests
                 form.UpdateButton.PerformClick()
                 WriteItems("1001|Blue teapot|£14.00|bidder2 (3)|14-Dec-26 20:00:00 GMT|no")
                 form.UpdateMenuItem.PerformClick()
+                WriteItems("1001|Blue teapot|£15.00|jsmith (42)|14-Dec-26 20:00:00 GMT|no")
+                'the refresh timer, made to elapse once, soon
+                form.RefreshTimer.AutoReset = False
+                form.RefreshTimer.Interval = 100
+                form.RefreshTimer.Start()
+                Dim waited As Date = Now
+                Do Until CStr(form.AuctionGrid.Item(0, 2)) = "£15.00" OrElse (Now - waited).TotalSeconds > 30
+                    Application.DoEvents()
+                Loop
                 Close(form)
             End Sub)
-        Assert.Equal({"frmnag", "New bid(s) detected"}, shown)
-        Assert.Equal({"1001|Blue teapot|£14.00|bidder2(3)|14-Dec-26 20:00:00 GMT"}, Stored())
+        Assert.Equal({"frmnag", "New bid(s) detected", "New bid(s) detected"}, shown)
+        Assert.Equal({"1001|Blue teapot|£15.00|jsmith(42)|14-Dec-26 20:00:00 GMT"}, Stored())
     End Sub
 
     <Fact>
