@@ -4,9 +4,9 @@ Public Class Utilities
     Public Shared Sub getupdate(ByVal strCurrentVersion As String, ByVal strUpdateURL As String)
         Dim strLatestVersion As String, bnewer As Boolean
         Try
-            Dim client As New System.Net.WebClient()
-            strLatestVersion = client.DownloadString(strUpdateURL).Trim()
-            client.Dispose()
+            Using client As New System.Net.WebClient()
+                strLatestVersion = client.DownloadString(strUpdateURL).Trim()
+            End Using
             bnewer = New Version(strLatestVersion) > New Version(strCurrentVersion)
         Catch ex As Exception
             MessageBox.Show("Sorry there was a problem checking for a new version", "Ooops", MessageBoxButtons.OK, MessageBoxIcon.Error)

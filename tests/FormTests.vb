@@ -4,7 +4,7 @@ Public Class FormTests
 
     <Fact>
     Public Sub RemoveTakesTheCurrentRowOutOfTheGridAndTheDatabase()
-        Store({"1001", "Blue teapot", "£12.50", "jsmith(42)", "14-Dec-26 20:00:00 GMT"}, {"1002", "Red kettle", "£3.00", "N/A", "15-Dec-26 20:00:00 GMT"})
+        Store(Teapot, Kettle)
         Dim left As New List(Of Integer)
         Run(Sub()
                 Dim form As frmaucspy = Open()

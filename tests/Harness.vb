@@ -11,6 +11,8 @@ Public MustInherit Class AucspyTest
     Protected ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
     Protected ReadOnly Database As String = Path.Combine(Folder, "aucspy.mdb")
     Protected ReadOnly WebFolder As String = Path.GetFullPath(Path.Combine(Folder, "../../../../stubs/web"))
+    Protected Const Teapot As String = "1001|Blue teapot|£12.50|jsmith(42)|14-Dec-26 20:00:00 GMT"
+    Protected Const Kettle As String = "1002|Red kettle|£3.00|N/A|15-Dec-26 20:00:00 GMT"
     Private ReadOnly saved As New Dictionary(Of String, Byte())
     Private ReadOnly settings As New Dictionary(Of String, Object)
 
@@ -63,7 +65,7 @@ Public MustInherit Class AucspyTest
                                 If nag IsNot Nothing AndAlso Not nag.NagOkButton.Enabled Then Continue For
                                 handled.Add(window)
                                 Dim message As Reflection.FieldInfo = window.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                shown.Add(If(message Is Nothing, window.Name, CStr(message?.GetValue(window))))
+                                shown.Add(If(message Is Nothing, window.Name, CStr(message.GetValue(window))))
                                 'answered from the message queue, so that a window the answer opens is answered too
                                 window.BeginInvoke(
                                     Sub()
@@ -118,21 +120,23 @@ Public MustInherit Class AucspyTest
         form.Dispose()
     End Sub
 
-    'puts these rows, and only these, in aucspy.mdb through the program's own adapter
-    Protected Sub Store(ByVal ParamArray rows()() As String)
+    'puts these rows ("Item|Description|Price|Bidder|Ends"), and only these, in aucspy.mdb through
+    'the program's own adapter
+    Protected Sub Store(ByVal ParamArray rows() As String)
         Dim form As frmaucspy = Create()
         form.DataAdapter.Fill(form.AuctionData)
         For Each row As DataRow In form.AuctionData.auction.Select()
             row.Delete()
         Next
-        For Each row() As String In rows
-            form.AuctionData.auction.AddauctionRow(row(0), row(1), row(2), row(3), row(4))
+        For Each row As String In rows
+            Dim field() As String = row.Split("|"c)
+            form.AuctionData.auction.AddauctionRow(field(0), field(1), field(2), field(3), field(4))
         Next
         form.DataAdapter.Update(form.AuctionData)
         form.Dispose()
     End Sub
 
-    'the rows in aucspy.mdb as a restarted program loads them, each as "Item|Description|Price|Bidder|Ends"
+    'the rows in aucspy.mdb as a restarted program loads them, in Store's form
     Protected Function Stored() As List(Of String)
         Dim form As frmaucspy = Create(), rows As New List(Of String)
         form.DataAdapter.Fill(form.AuctionData)

@@ -32,7 +32,7 @@ Public Class ShellTests
 
     <Fact>
     Public Sub DoubleClickOpensTheItemsPage()
-        Store({"1001", "Blue teapot", "£12.50", "jsmith(42)", "14-Dec-26 20:00:00 GMT"}, {"1002", "Red kettle", "£3.00", "N/A", "15-Dec-26 20:00:00 GMT"})
+        Store(Teapot, Kettle)
         Dim doubleClick As Reflection.MethodInfo = GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Run(Sub()
                 Dim form As frmaucspy = Open()

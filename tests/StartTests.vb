@@ -3,8 +3,8 @@ Public Class StartTests
 
     <Fact>
     Public Sub StoredRowsShowInTheGridAfterTheNag()
-        Store({"1001", "Blue teapot", "£12.50", "jsmith(42)", "14-Dec-26 20:00:00 GMT"}, {"1002", "Red kettle", "£3.00", "N/A", "15-Dec-26 20:00:00 GMT"})
-        Dim rows As Integer, description As Object
+        Store(Teapot, Kettle)
+        Dim rows As Integer, description As Object = Nothing
         Dim shown As List(Of String) = Run(
             Sub()
                 Dim form As frmaucspy = Open()

@@ -2,8 +2,6 @@
 Public Class WebTests
     Inherits AucspyTest
 
-    Private Const Teapot As String = "1001|Blue teapot|£12.50|jsmith(42)|14-Dec-26 20:00:00 GMT"
-
     Public Sub New()
         WriteItems("1001|Blue teapot|£12.50|jsmith (42)|14-Dec-26 20:00:00 GMT|no",
                    "1002|Red kettle|£3.00||15-Dec-26 20:00:00 GMT|no",
@@ -31,12 +29,12 @@ Public Class WebTests
                 Close(form)
             End Sub, Typing("1001", "1002"))
         Assert.Equal({"frmnag", "frmnag", "frmadditm", "frmnag", "frmadditm"}, shown)
-        Assert.Equal({Teapot, "1002|Red kettle|£3.00|N/A|15-Dec-26 20:00:00 GMT"}, Stored())
+        Assert.Equal({Teapot, Kettle}, Stored())
     End Sub
 
     <Fact>
     Public Sub AddRefusesAKnownUnknownOrEmptyNumber()
-        Store(Teapot.Split("|"c))
+        Store(Teapot)
         Dim shown As List(Of String) = Run(
             Sub()
                 Dim form As frmaucspy = Open()
@@ -51,7 +49,7 @@ Public Class WebTests
 
     <Fact>
     Public Sub UnregisteredAddStopsAtTwoRows()
-        Store(Teapot.Split("|"c), {"1002", "Red kettle", "£3.00", "N/A", "15-Dec-26 20:00:00 GMT"})
+        Store(Teapot, Kettle)
         Dim shown As List(Of String) = Run(
             Sub()
                 Dim form As frmaucspy = Open()
@@ -75,7 +73,7 @@ Public Class WebTests
 
     <Fact>
     Public Sub UpdateTellsOfANewBid()
-        Store(Teapot.Split("|"c))
+        Store(Teapot)
         Dim shown As List(Of String) = Run(
             Sub()
                 Dim form As frmaucspy = Open()
