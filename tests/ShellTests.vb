@@ -37,6 +37,7 @@ Public Class ShellTests
         Run(Sub()
                 Dim form As frmaucspy = Open()
                 doubleClick.Invoke(form.AuctionGrid, {EventArgs.Empty})
+                HandedOn(1)
                 AuctionScraper.SiteUrl = "http://cgi.ebay.com"
                 form.BidCheckBox.Checked = True
                 doubleClick.Invoke(form.AuctionGrid, {EventArgs.Empty})
