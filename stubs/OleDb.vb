@@ -52,17 +52,21 @@ Namespace Global.System.Data.OleDb
             Using connection As Mono.Data.Sqlite.SqliteConnection = SelectCommand.Connection.Open(),
                   command As New Mono.Data.Sqlite.SqliteCommand(SelectCommand.CommandText, connection),
                   reader As IDataReader = command.ExecuteReader()
-                Dim values(reader.FieldCount - 1) As Object
+                Dim table As DataTable = MappedTable(dataSet), values(reader.FieldCount - 1) As Object
                 While reader.Read()
                     reader.GetValues(values)
-                    dataSet.Tables(TableMappings("Table").DataSetTable).LoadDataRow(values, True)
+                    table.LoadDataRow(values, True)
                 End While
             End Using
         End Sub
 
         Public Sub Update(ByVal dataSet As DataSet)
-            Update(dataSet.Tables(TableMappings("Table").DataSetTable))
+            Update(MappedTable(dataSet))
         End Sub
+
+        Private Function MappedTable(ByVal dataSet As DataSet) As DataTable
+            Return dataSet.Tables(TableMappings("Table").DataSetTable)
+        End Function
 
         'sends each added, deleted and modified row through its command, then accepts it
         Public Sub Update(ByVal table As DataTable)

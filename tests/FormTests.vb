@@ -101,6 +101,6 @@ Public Class FormTests
                 version = about.VersionLabel.Text
                 about.OkButton.PerformClick()
             End Sub)
-        Assert.Equal("Version " & FileVersionInfo.GetVersionInfo(GetType(frmaucspy).Assembly.Location).ProductVersion, version)
+        Assert.Equal("Version " & RunningVersion, version)
     End Sub
 End Class

@@ -11,6 +11,8 @@ Public MustInherit Class AucspyTest
     Protected ReadOnly Folder As String = AppDomain.CurrentDomain.BaseDirectory
     Protected ReadOnly Database As String = Path.Combine(Folder, "aucspy.mdb")
     Protected ReadOnly WebFolder As String = Path.GetFullPath(Path.Combine(Folder, "../../../../stubs/web"))
+    'the version aucspy.exe reports as Application.ProductVersion
+    Protected ReadOnly RunningVersion As String = FileVersionInfo.GetVersionInfo(GetType(frmaucspy).Assembly.Location).ProductVersion
     Protected Const Teapot As String = "1001|Blue teapot|£12.50|jsmith(42)|14-Dec-26 20:00:00 GMT"
     Protected Const Kettle As String = "1002|Red kettle|£3.00|N/A|15-Dec-26 20:00:00 GMT"
     Private ReadOnly saved As New Dictionary(Of String, Byte())

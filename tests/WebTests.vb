@@ -103,7 +103,7 @@ Public Class WebTests
                 Dim form As frmaucspy = Open()
                 File.WriteAllText(version, "99.0")
                 form.CheckVersionMenuItem.PerformClick()
-                File.WriteAllText(version, FileVersionInfo.GetVersionInfo(GetType(frmaucspy).Assembly.Location).ProductVersion)
+                File.WriteAllText(version, RunningVersion)
                 form.CheckVersionMenuItem.PerformClick()
                 Dim proxy As Net.IWebProxy = Net.WebRequest.DefaultWebProxy
                 Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:1")
