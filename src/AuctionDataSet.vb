@@ -8,6 +8,9 @@ Public Class AuctionDataSet
         MyBase.New()
         tableauction = New auctionDataTable()
         Me.Tables.Add(tableauction)
+        'rows come only from the item pages: the read-only grid has no add row. Set once the table
+        'is in the set, since adding it makes a new default view under Mono
+        tableauction.DefaultView.AllowNew = False
     End Sub
 
     Public ReadOnly Property auction() As auctionDataTable

@@ -3,19 +3,27 @@ Public Class FormTests
     Inherits AucspyTest
 
     <Fact>
-    Public Sub RemoveTakesTheCurrentRowOutOfTheGridAndTheDatabase()
-        Store(Teapot, Kettle)
-        Dim left As New List(Of Integer)
+    Public Sub RemoveTakesTheClickedRowOutOfTheGridAndTheDatabase()
+        Const Lamp As String = "1003|Brass lamp|£20.00|lamplighter(7)|Ended"
+        Const Vase As String = "1004|Glass vase|£5.00|N/A|16-Dec-26 20:00:00 GMT"
+        Store(Teapot, Kettle, Lamp, Vase)
+        Dim shown As New List(Of Integer), left As New List(Of String())
         Run(Sub()
                 Dim form As frmaucspy = Open()
-                For Each click As Integer In {1, 2, 3}
+                'a click on the grid gives it the focus and makes the row it falls on current; the
+                'last falls on the emptied grid, on no row. A click on Remove takes the focus
+                For Each click As Integer In {1, 2, 0, 0, 0}
+                    form.AuctionGrid.Focus()
+                    If click < form.AuctionGrid.VisibleRowCount Then form.AuctionGrid.CurrentRowIndex = click
+                    form.RemoveButton.Focus()
                     form.RemoveButton.PerformClick()
-                    left.Add(form.AuctionData.auction.Rows.Count)
+                    shown.Add(form.AuctionGrid.VisibleRowCount)
+                    left.Add(Stored().ToArray())
                 Next
                 Close(form)
             End Sub)
-        Assert.Equal({1, 0, 0}, left)
-        Assert.Empty(Stored())
+        Assert.Equal({3, 2, 1, 0, 0}, shown)
+        Assert.Equal({New String() {Teapot, Lamp, Vase}, New String() {Teapot, Lamp}, New String() {Lamp}, New String() {}, New String() {}}, left)
     End Sub
 
     <Fact>

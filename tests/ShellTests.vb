@@ -36,14 +36,19 @@ Public Class ShellTests
         Dim doubleClick As Reflection.MethodInfo = GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
         Run(Sub()
                 Dim form As frmaucspy = Open()
+                'a click on the second row makes it current
+                form.AuctionGrid.CurrentRowIndex = 1
                 doubleClick.Invoke(form.AuctionGrid, {EventArgs.Empty})
                 HandedOn(1)
+                'an update reloads the rows from the item pages (stubs/web); a click makes the second row current again
+                form.UpdateButton.PerformClick()
+                form.AuctionGrid.CurrentRowIndex = 1
                 AuctionScraper.SiteUrl = "http://cgi.ebay.com"
                 form.BidCheckBox.Checked = True
                 doubleClick.Invoke(form.AuctionGrid, {EventArgs.Empty})
                 Close(form)
             End Sub)
-        Assert.Equal("http://cgi.ebay.co.uk/ws/eBayISAPI.dll?ViewItem&item=1001 http://cgi.ebay.com/ws/eBayISAPI.dll?ViewItem&item=1001#ShippingPayment", String.Join(" ", HandedOn(2)))
+        Assert.Equal("http://cgi.ebay.co.uk/ws/eBayISAPI.dll?ViewItem&item=1002 http://cgi.ebay.com/ws/eBayISAPI.dll?ViewItem&item=1002#ShippingPayment", String.Join(" ", HandedOn(2)))
     End Sub
 
     <Fact>

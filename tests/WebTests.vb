@@ -21,14 +21,18 @@ Public Class WebTests
     <Fact>
     Public Sub AddSavesTheItemFromItsPage()
         Store()
+        Dim rows As New List(Of Integer)
         Dim shown As List(Of String) = Run(
             Sub()
                 Dim form As frmaucspy = Open()
                 form.AddButton.PerformClick()
+                rows.Add(form.AuctionGrid.VisibleRowCount)
                 form.AddMenuItem.PerformClick()
+                rows.Add(form.AuctionGrid.VisibleRowCount)
                 Close(form)
             End Sub, Typing("1001", "1002"))
         Assert.Equal({"frmnag", "frmnag", "frmadditm", "frmnag", "frmadditm"}, shown)
+        Assert.Equal({1, 2}, rows)
         Assert.Equal({Teapot, Kettle}, Stored())
     End Sub
 
