@@ -4,7 +4,6 @@ Public Class FormTests
 
     <Fact>
     Public Sub RemoveTakesTheClickedRowOutOfTheGridAndTheDatabase()
-        Const Lamp As String = "1003|Brass lamp|£20.00|lamplighter(7)|Ended"
         Const Vase As String = "1004|Glass vase|£5.00|N/A|16-Dec-26 20:00:00 GMT"
         Store(Teapot, Kettle, Lamp, Vase)
         Dim shown As New List(Of Integer), left As New List(Of String())

@@ -15,6 +15,7 @@ Public MustInherit Class AucspyTest
     Protected ReadOnly RunningVersion As String = FileVersionInfo.GetVersionInfo(GetType(frmaucspy).Assembly.Location).ProductVersion
     Protected Const Teapot As String = "1001|Blue teapot|£12.50|jsmith(42)|14-Dec-26 20:00:00 GMT"
     Protected Const Kettle As String = "1002|Red kettle|£3.00|N/A|15-Dec-26 20:00:00 GMT"
+    Protected Const Lamp As String = "1003|Brass lamp|£20.00|lamplighter(7)|Ended"
     Private ReadOnly saved As New Dictionary(Of String, Byte())
     Private ReadOnly settings As New Dictionary(Of String, Object)
 

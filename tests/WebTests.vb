@@ -72,7 +72,7 @@ Public Class WebTests
                 form.AddButton.PerformClick()
                 Close(form)
             End Sub, Typing("1003"))
-        Assert.Equal({"1003|Brass lamp|£20.00|lamplighter(7)|Ended"}, Stored())
+        Assert.Equal({Lamp}, Stored())
     End Sub
 
     <Fact>
