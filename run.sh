@@ -10,7 +10,9 @@ dotnet build "$([ "${1:-start}" = test ] && echo tests || echo src)" -nologo -v 
 (cd stubs/web && exec mono bin/Debug/net48/web.exe "$port") &
 trap "kill $!" EXIT
 export http_proxy=http://127.0.0.1:$port
-display() { if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a "$@"; fi; }
+# -noreset: an X server resets when its last client leaves, and drops a connection that comes in
+# meanwhile; System.Drawing opens and closes the display just before Windows Forms opens it.
+display() { if [ -n "${DISPLAY:-}" ]; then "$@"; else xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" "$@"; fi; }
 case "${1:-start}" in
   test) shift; display dotnet test tests --no-build "$@" ;;
   *) display mono src/bin/Debug/net48/aucspy.exe ;;
