@@ -26,12 +26,10 @@ Module AuctionScraper
     Public Function FetchPage() As Object 'function to grab webpage
 
         Dim m As WebRequest = WebRequest.Create(auction)
-        Dim r As WebResponse
 
-        r = m.GetResponse()
-        Dim abc As New StreamReader(r.GetResponseStream)
-        PageHtml = abc.ReadToEnd()
-        r.Close()
+        Using r As WebResponse = m.GetResponse(), abc As New StreamReader(r.GetResponseStream)
+            PageHtml = abc.ReadToEnd()
+        End Using
 
     End Function
     Public Function StripTags(ByVal txt As String) As String ' function to strip HTML
@@ -49,6 +47,7 @@ Module AuctionScraper
         If str.Length < 2 Then str = Split(PageHtml, "Price:")
         If str.Length < 2 Then str = Split(PageHtml, "Winning bid:")
         If str.Length < 2 Then str = Split(PageHtml, "Sold for:")
+        If str.Length < 2 Then Return "N/A"
 
         Trim(str(1))
 
@@ -114,13 +113,15 @@ Module AuctionScraper
 
         str = Split(PageHtml, "Ends")
         If str.Length < 2 Then Return "Ended"
+        'the end time follows the second "Ends", or the only one
+        Dim part As Integer = Math.Min(2, UBound(str))
 
 
-        Trim(str(2))
+        Trim(str(part))
 
         Dim stra() As String
         Dim t As String
-        stra = Split(str(2), Chr(13))
+        stra = Split(str(part), Chr(13))
         t = stra(0).Remove(0, 1)
 
 

@@ -226,6 +226,8 @@ Public Class frmaucspy
         ' comparison.
         If checkitem(frm.ItemNumberBox.Text) = False Then
             MessageBox.Show("Already watching this item", "Ooops!", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            frm.Dispose()
+            updfrm.Dispose()
             Exit Sub
         End If
         AuctionScraper.auction = AuctionScraper.SiteUrl & "/ws/eBayISAPI.dll?ViewItem&item=" & frm.ItemNumberBox.Text
@@ -274,6 +276,7 @@ Public Class frmaucspy
             End If
         End If
         rowcount = items.Length
+        Dim oldrows As DataTable = CType(CType(Me.BindingContext(AuctionData, "auction"), CurrencyManager).List, DataView).ToTable()
         'remove the old rows
         For count = 0 To rowcount - 2
             ' Each removal shifts the rest up, so index 0 always names the next old row.
@@ -281,12 +284,13 @@ Public Class frmaucspy
         Next
         ' Deletes are written to the database before any row is fetched again, so the re-added
         ' rows go in as plain inserts. getwebdata adds a row only when the page is read without an
-        ' exception, so an item that fails here is not written back.
+        ' exception, so an item that fails here goes back in as its old row.
         DataAdapter.Update(AuctionData.auction)
         'read every item again
         For count = 0 To rowcount - 2
             AuctionScraper.auction = AuctionScraper.SiteUrl & "/ws/eBayISAPI.dll?ViewItem&item=" & items(count)
             getwebdata(items(count))
+            If AuctionData.auction.Rows.Count = count Then AuctionData.auction.Rows.Add(oldrows.Rows(count).ItemArray)
         Next
         DataAdapter.Update(AuctionData.auction)
         ' Reloads from the database so the grid shows exactly what was stored.
@@ -298,10 +302,9 @@ Public Class frmaucspy
         End If
         animico()
         'compare the new prices with the old ones
-        For count = 0 To rowcount - 2
-            ' Old and new prices are compared by grid position after the reload, not by item
-            ' number.
-            If AuctionGrid.Item(count, 2) <> prices(count) Then
+        For count = 0 To AuctionData.auction.Rows.Count - 1
+            ' Each reloaded row is compared with the old price of its own item number.
+            If AuctionGrid.Item(count, 2) <> prices(Array.IndexOf(items, AuctionGrid.Item(count, 0))) Then
                 newbids = True
             End If
         Next
@@ -393,6 +396,7 @@ Public Class frmaucspy
         frm = New frmabout
         frm.Owner = Me
         frm.ShowDialog()
+        frm.Dispose()
         If Me.Visible Then
             Activate()
         End If
@@ -414,6 +418,7 @@ Public Class frmaucspy
             AuctionScraper.IsEnabled = True
             registeredversion()
         End If
+        frm.Dispose()
         If Me.Visible = btrue Then
             Activate()
         End If

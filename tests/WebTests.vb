@@ -1,4 +1,5 @@
-' Add, update and check version through the stand-in for the eBay and update sites (stubs/web).
+' Add, update and check version through the stand-in for the eBay and update sites (stubs/web),
+' and the reading of an item page that they rest on.
 Public Class WebTests
     Inherits AucspyTest
 
@@ -75,6 +76,14 @@ Public Class WebTests
         Assert.Equal({Lamp}, Stored())
     End Sub
 
+    'a page may name its end only once, or show none of the price labels
+    <Fact>
+    Public Sub ParsingTakesAPageWithOneEndsAndNoPrice()
+        AuctionScraper.PageHtml = "Blue teapot" & vbCrLf & "Ends: 14-Dec-26 20:00:00 GMT" & vbCrLf
+        Assert.Equal("14-Dec-26 20:00:00 GMT", AuctionScraper.ParseEndStatus())
+        Assert.Equal("N/A", AuctionScraper.ParseCurrentBid())
+    End Sub
+
     <Fact>
     Public Sub UpdateTellsOfANewBid()
         Store(Teapot)
@@ -97,6 +106,23 @@ Public Class WebTests
             End Sub)
         Assert.Equal({"frmnag", "New bid(s) detected", "New bid(s) detected"}, shown)
         Assert.Equal({"1001|Blue teapot|£15.00|jsmith(42)|14-Dec-26 20:00:00 GMT"}, Stored())
+    End Sub
+
+    <Fact>
+    Public Sub UpdateKeepsAnItemItCannotRead()
+        Store(Teapot, Kettle)
+        WriteItems("1002|Red kettle|£3.00||15-Dec-26 20:00:00 GMT|no")
+        Dim rows As Integer
+        Dim shown As List(Of String) = Run(
+            Sub()
+                Dim form As frmaucspy = Open()
+                form.UpdateButton.PerformClick()
+                rows = form.AuctionGrid.VisibleRowCount
+                Close(form)
+            End Sub)
+        Assert.Equal({"frmnag", "Sorry there was a problem with item 1001"}, shown)
+        Assert.Equal(2, rows)
+        Assert.Equal({Teapot, Kettle}, Stored())
     End Sub
 
     <Fact>
