@@ -16,7 +16,7 @@ Module AuctionScraper
     Public UserName As String = ""
     Public RegCode As String = ""
 
-    Public auction As String 'ebay url
+    Public AuctionUrl As String 'ebay url
 
     Public IsEnabled As Boolean = False
     Public ShowUpdate As Boolean = True
@@ -25,10 +25,10 @@ Module AuctionScraper
 
     Public Function FetchPage() As Object 'function to grab webpage
 
-        Dim m As WebRequest = WebRequest.Create(auction)
+        Dim request As WebRequest = WebRequest.Create(AuctionUrl)
 
-        Using r As WebResponse = m.GetResponse(), abc As New StreamReader(r.GetResponseStream)
-            PageHtml = abc.ReadToEnd()
+        Using response As WebResponse = request.GetResponse(), reader As New StreamReader(response.GetResponseStream)
+            PageHtml = reader.ReadToEnd()
         End Using
 
     End Function
@@ -39,7 +39,7 @@ Module AuctionScraper
     Public Function ParseCurrentBid() As Object 'parse for current bid amount
         Dim str() As String
         Dim stra() As String
-        Dim z() As Char = {Chr(10), Chr(9), Chr(32), Chr(13), Chr(32)}
+        Dim trimchars() As Char = {Chr(10), Chr(9), Chr(32), Chr(13), Chr(32)}
 
         str = Split(PageHtml, "Current bid:")
         If str.Length < 2 Then str = Split(PageHtml, "Starting bid:")
@@ -49,13 +49,11 @@ Module AuctionScraper
         If str.Length < 2 Then str = Split(PageHtml, "Sold for:")
         If str.Length < 2 Then Return "N/A"
 
-        Trim(str(1))
-
         stra = Split(str(1), ".")
-        Dim bw As String = stra(0).Trim(z) & "." & stra(1)(0) & stra(1)(1)
+        Dim bid As String = stra(0).Trim(trimchars) & "." & stra(1)(0) & stra(1)(1)
 
 
-        Return bw
+        Return bid
 
     End Function
 
@@ -77,7 +75,7 @@ Module AuctionScraper
     Public Function ParseBidder() As Object 'parse for high bidder
         Dim str() As String
         Dim stra() As String
-        Dim z() As Char = {Chr(10), Chr(9), Chr(32), Chr(13), Chr(12), Chr(0)}
+        Dim trimchars() As Char = {Chr(10), Chr(9), Chr(32), Chr(13), Chr(12), Chr(0)}
 
 
         str = Split(PageHtml, "High bidder:")
@@ -85,24 +83,22 @@ Module AuctionScraper
         If str.Length < 2 Then str = Split(PageHtml, "Buyer:")
         If str.Length < 2 Then Return "N/A"
 
-        Trim(str(1))
-
         stra = Split(str(1), ")")
-        Dim cdv As String = stra(0).Trim(z) & ")"
-        Dim I() As String = Split(cdv, Chr(10))
-        If I.Length > 1 Then
+        Dim bidder As String = stra(0).Trim(trimchars) & ")"
+        Dim parts() As String = Split(bidder, Chr(10))
+        If parts.Length > 1 Then
 
-            cdv = (I(0)).Trim(z)
-            cdv = cdv & (I(1)).Trim(z)
+            bidder = parts(0).Trim(trimchars)
+            bidder = bidder & parts(1).Trim(trimchars)
 
         Else
 
-            I = Split(cdv, " ")
-            cdv = (I(0)).Trim(z) & I(1)
+            parts = Split(bidder, " ")
+            bidder = parts(0).Trim(trimchars) & parts(1)
 
         End If
 
-        Return cdv
+        Return bidder
 
     End Function
 
@@ -116,30 +112,27 @@ Module AuctionScraper
         'the end time follows the second "Ends", or the only one
         Dim part As Integer = Math.Min(2, UBound(str))
 
-
-        Trim(str(part))
-
         Dim stra() As String
-        Dim t As String
+        Dim endtime As String
         stra = Split(str(part), Chr(13))
-        t = stra(0).Remove(0, 1)
+        endtime = stra(0).Remove(0, 1)
 
 
-        Return Trim(t)
+        Return Trim(endtime)
 
     End Function
-    Public Function ParseAuctionDetail() As Object 'add time remaining to endtime
+    Public Function ParseAuctionDetail() As Object 'parse for the item description
 
         Dim str() As String
         Dim stra() As String
-        Dim z() As Char = {Chr(10), Chr(9), Chr(32), Chr(13)}
+        Dim trimchars() As Char = {Chr(10), Chr(9), Chr(32), Chr(13)}
         str = Split(PageHtml, "var")
         stra = Split(str(0), "T ) ") 'sold price
         If stra.Length < 2 Then stra = Split(str(0), "T) ")
-        Dim df As String = stra(1).Trim(z)
-        df = df.Remove(0, 1)
+        Dim description As String = stra(1).Trim(trimchars)
+        description = description.Remove(0, 1)
 
-        Return df
+        Return description
     End Function
 
     Public Sub CreateRegistryKey() 'create registry for storing prefs if it does not exist

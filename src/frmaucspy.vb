@@ -134,10 +134,10 @@ Public Class frmaucspy
             AuctionScraper.FetchPage()
             AuctionScraper.PageHtml = AuctionScraper.StripTags(AuctionScraper.PageHtml)
             'initialize strings for description, bid, bidder, status components
-            description = CType(AuctionScraper.ParseAuctionDetail(), String)
-            bid = CType(AuctionScraper.ParseCurrentBid(), String)
-            bidder = CType(AuctionScraper.ParseBidder(), String)
-            status = CType(AuctionScraper.ParseEndStatus(), String)
+            description = AuctionScraper.ParseAuctionDetail()
+            bid = AuctionScraper.ParseCurrentBid()
+            bidder = AuctionScraper.ParseBidder()
+            status = AuctionScraper.ParseEndStatus()
             'add new row to data set
             AuctionData.auction.AddauctionRow(item, description, bid, bidder, status)
         Catch ex As Exception
@@ -230,7 +230,7 @@ Public Class frmaucspy
             updfrm.Dispose()
             Exit Sub
         End If
-        AuctionScraper.auction = AuctionScraper.SiteUrl & "/ws/eBayISAPI.dll?ViewItem&item=" & frm.ItemNumberBox.Text
+        AuctionScraper.AuctionUrl = AuctionScraper.SiteUrl & "/ws/eBayISAPI.dll?ViewItem&item=" & frm.ItemNumberBox.Text
         updfrm.Owner = Me
         updfrm.Text = "Adding new item"
         updfrm.StatusLabel.Text = "Adding item " & frm.ItemNumberBox.Text
@@ -288,7 +288,7 @@ Public Class frmaucspy
         DataAdapter.Update(AuctionData.auction)
         'read every item again
         For count = 0 To rowcount - 2
-            AuctionScraper.auction = AuctionScraper.SiteUrl & "/ws/eBayISAPI.dll?ViewItem&item=" & items(count)
+            AuctionScraper.AuctionUrl = AuctionScraper.SiteUrl & "/ws/eBayISAPI.dll?ViewItem&item=" & items(count)
             getwebdata(items(count))
             If AuctionData.auction.Rows.Count = count Then AuctionData.auction.Rows.Add(oldrows.Rows(count).ItemArray)
         Next
