@@ -45,7 +45,7 @@ Public Class frmaucspy
     End Sub
     Private Sub configgrid()
         Dim count As Integer
-        Dim gridtable As System.Windows.Forms.DataGridTableStyle = New System.Windows.Forms.DataGridTableStyle
+        Dim gridtable As New DataGridTableStyle
         'defining various appearance parameters such as colors
         gridtable.AlternatingBackColor = System.Drawing.Color.LemonChiffon
         gridtable.ReadOnly = True
@@ -94,33 +94,33 @@ Public Class frmaucspy
     'code for tray icon animation
     Public Sub animico()
         ' Static state survives between calls. -1 means the icons have not been built yet.
-        Static iiter As Integer = -1
+        Static iconindex As Integer = -1
         ' Holds exactly two icons, so the image list must not contain more than two images.
-        Static iicons(1) As System.Drawing.Icon
+        Static icons(1) As System.Drawing.Icon
         Dim bmp As Image
-        If iiter = -1 Then
+        If iconindex = -1 Then
             For Each bmp In IconImages.Images
-                iiter = iiter + 1
+                iconindex = iconindex + 1
                 'little quirkiness to allow us to animate in the tray. grabbing icon from imagelist doesnt seem to work unless you do it this way.
                 'decided this may as well be a static variable too, since the only thinga re currently using are two icons
-                iicons(iiter) = System.Drawing.Icon.FromHandle(CType(IconImages.Images.Item(iiter), System.Drawing.Bitmap).GetHicon)
+                icons(iconindex) = System.Drawing.Icon.FromHandle(CType(IconImages.Images.Item(iconindex), System.Drawing.Bitmap).GetHicon)
             Next
-            iiter = -1
+            iconindex = -1
         End If
         ' Calls alternate 0, 1, 0, and so on. updateaucspy calls this once before and once after
         ' the refresh, so the first call shows "Updating" and the second restores "Aucspy".
-        iiter = iiter + 1
-        'iiter will always be either 0 or 1 in here
-        If iiter > 1 Then
-            iiter = 0
+        iconindex = iconindex + 1
+        'iconindex will always be either 0 or 1 in here
+        If iconindex > 1 Then
+            iconindex = 0
         End If
         'flicker the tray icon
-        If iiter = 1 Then
+        If iconindex = 1 Then
             TrayIcon.Text = "Aucspy"
         Else
             TrayIcon.Text = "Updating"
         End If
-        TrayIcon.Icon = iicons(iiter)
+        TrayIcon.Icon = icons(iconindex)
     End Sub
     Private Sub RefreshTimer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles RefreshTimer.Elapsed
         ' SynchronizingObject is the form, so this runs on the UI thread and may touch the grid
@@ -145,18 +145,17 @@ Public Class frmaucspy
         End Try
     End Function
     Private Sub grid_dblclick(ByVal sender As Object, ByVal e As System.EventArgs) Handles AuctionGrid.DoubleClick
-        Dim item As String, goto_bid As Boolean, auctionstring As String
-        goto_bid = True
-        Dim rowvinst As Integer
-        rowvinst = AuctionGrid.CurrentRowIndex
+        Dim item As String, auctionstring As String
+        Dim currentrow As Integer
+        currentrow = AuctionGrid.CurrentRowIndex
         ' CurrentRowIndex is -1 when the grid has no current row; Mono's grid keeps 0 on an empty list.
-        If rowvinst < 0 Or rowvinst >= AuctionData.auction.Rows.Count Then
+        If currentrow < 0 Or currentrow >= AuctionData.auction.Rows.Count Then
             Exit Sub
         End If
         ' Column 0 holds the item number.
-        item = CType(AuctionGrid.Item(rowvinst, 0), String)
+        item = CType(AuctionGrid.Item(currentrow, 0), String)
         ' With the box ticked, the page opens at the #ShippingPayment anchor.
-        If BidCheckBox.Checked = goto_bid Then
+        If BidCheckBox.Checked Then
             auctionstring = AuctionScraper.SiteUrl & "/ws/eBayISAPI.dll?ViewItem&item=" & item & "#ShippingPayment"
         Else
             auctionstring = AuctionScraper.SiteUrl & "/ws/eBayISAPI.dll?ViewItem&item=" & item
@@ -164,8 +163,6 @@ Public Class frmaucspy
         Process.Start(auctionstring)
     End Sub
     Private Sub getoptions()
-        Dim bvisual As Boolean
-        bvisual = True
         If AuctionScraper.ExpectedRegCode <> "" Then
             If AuctionScraper.ExpectedRegCode = AuctionScraper.RegCode Then
                 AuctionScraper.IsEnabled = True
@@ -185,7 +182,7 @@ Public Class frmaucspy
             RefreshTimer.Interval = AuctionScraper.RefreshInterval
             RefreshTimer.Start()
         End If
-        If Me.Visible = bvisual Then
+        If Me.Visible Then
             Activate()
         End If
         frm.Dispose()
@@ -243,8 +240,6 @@ Public Class frmaucspy
         updfrm.Dispose()
     End Sub
     Private Sub updateaucspy()
-        Dim btrue As Boolean
-        btrue = True
         Dim frm As New frmupdate()
         Dim count As Integer
         Dim items() As String, prices() As String
@@ -262,7 +257,7 @@ Public Class frmaucspy
             items(count) = CType(AuctionGrid.Item(count, 0), String)
             prices(count) = CType(AuctionGrid.Item(count, 2), String)
         Next
-        If AuctionScraper.ShowUpdate = btrue Then
+        If AuctionScraper.ShowUpdate Then
             frm.Owner = Me
             frm.Visible = True
             frm.Refresh()
@@ -296,7 +291,7 @@ Public Class frmaucspy
         ' Reloads from the database so the grid shows exactly what was stored.
         AuctionData.Clear()
         DataAdapter.Fill(AuctionData)
-        If AuctionScraper.ShowUpdate = btrue Then
+        If AuctionScraper.ShowUpdate Then
             frm.Hide()
             frm.Dispose()
         End If
@@ -308,25 +303,21 @@ Public Class frmaucspy
                 newbids = True
             End If
         Next
-        If newbids = btrue Then
+        If newbids Then
             MessageBox.Show("New bid(s) detected", "Attention", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
     End Sub
     Private Sub onclickadd(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddButton.Click
         addnewitem()
         'code for bringing it to front when triggered by from system tray
-        Dim islocal As Boolean
-        islocal = True
-        If Me.Visible = islocal Then
+        If Me.Visible Then
             Activate()
         End If
     End Sub
     Private Sub onclickupdate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateButton.Click
-        Dim x As Boolean
-        x = True
         updateaucspy()
         ' code added to allow clicks from the system tray to bring the form to the front
-        If Me.Visible = x Then
+        If Me.Visible Then
             Activate()
         End If
     End Sub
@@ -342,11 +333,9 @@ Public Class frmaucspy
         DataAdapter.Update(AuctionData.auction)
     End Sub
     Private Sub onclickoptions(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OptionsButton.Click
-        Dim bvisual As Boolean
-        bvisual = True
         getoptions()
         ' code added to allow clicks from the system tray to bring the form to the front
-        If Me.Visible = bvisual Then
+        If Me.Visible Then
             Activate()
         End If
     End Sub
@@ -357,11 +346,9 @@ Public Class frmaucspy
         hidetotray()
     End Sub
     Private Sub onclickupdatefromsystray(ByVal sender As Object, ByVal e As System.EventArgs) Handles UpdateMenuItem.Click
-        Dim breload As Boolean
-        breload = True
         updateaucspy()
         ' code added to allow clicks from the system tray to bring the form to the front
-        If Me.Visible = breload Then
+        If Me.Visible Then
             Activate()
         End If
     End Sub
@@ -391,7 +378,7 @@ Public Class frmaucspy
         strUpdateURL = "http://www.updates.example/software/aucspyver.txt"
         Utilities.getupdate(strCurrentVersion, strUpdateURL)
     End Sub
-    Private Sub onclicknagfromsystray(ByVal sender As Object, ByVal e As System.EventArgs) Handles AboutBoxMenuItem.Click
+    Private Sub onclickaboutfromsystray(ByVal sender As Object, ByVal e As System.EventArgs) Handles AboutBoxMenuItem.Click
         Dim frm As frmabout
         frm = New frmabout
         frm.Owner = Me
@@ -408,8 +395,6 @@ Public Class frmaucspy
     End Sub
     Private Sub onclickregisterfromsystray(ByVal sender As Object, ByVal e As System.EventArgs) Handles RegisterMenuItem.Click
         Dim frm As frmreg
-        Dim btrue As Boolean
-        btrue = True
         frm = New frmreg()
         frm.Owner = Me
         frm.ShowDialog()
@@ -419,7 +404,7 @@ Public Class frmaucspy
             registeredversion()
         End If
         frm.Dispose()
-        If Me.Visible = btrue Then
+        If Me.Visible Then
             Activate()
         End If
     End Sub

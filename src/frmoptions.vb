@@ -41,17 +41,15 @@ Public Class frmoptions
                             ByVal sender As System.Object, _
                             ByVal e As System.EventArgs _
                             ) Handles OkButton.Click
-        Const enable As Boolean = True
-
         Me.Hide()
 
         StoreInterval()
 
 
-        If Me.UkRadio.Checked = enable Then
+        If Me.UkRadio.Checked Then
             AuctionScraper.SiteUrl = "http://cgi.ebay.co.uk"
 
-        ElseIf Me.ComRadio.Checked = enable Then
+        ElseIf Me.ComRadio.Checked Then
             AuctionScraper.SiteUrl = "http://cgi.ebay.com"
 
         Else
@@ -60,7 +58,7 @@ Public Class frmoptions
 
         End If
 
-        If Me.ShowUpdateCheckBox.Checked = enable Then
+        If Me.ShowUpdateCheckBox.Checked Then
             AuctionScraper.ShowUpdate = True
         Else
             AuctionScraper.ShowUpdate = False
